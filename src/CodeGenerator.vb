@@ -58,7 +58,7 @@ Public Class CodeGenerator
         Try
             ' Any exception is only logged through ExceptionHandler, with the form name, control
             ' name and message; nothing is rethrown to the caller.
-            Me.DisablePasswordFields(CType(sender, CheckBox).Checked)
+            Me.DisablePasswordFields(Not CType(sender, CheckBox).Checked)
         Catch ex As Exception
             Dim objExceptionHandler As New ExceptionHandler(Me.Name, CType(sender, CheckBox).Name, ex.Message)
         End Try
@@ -144,6 +144,17 @@ Public Class CodeGenerator
         Try
             'Refresh tables.
             Me.GetTablesList()
+        Catch ex As Exception
+            'Log error
+            Dim objExceptionHandler As New ExceptionHandler(Me.Name, CType(sender, Button).Name, ex.Message)
+        End Try
+    End Sub
+
+    'Handles the refresh stored procedures button click event.
+    Private Sub cmdRefreshStoredProcedures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefreshStoredProcedures.Click
+        Try
+            'Refresh stored procedures.
+            Me.GetStoredProceduresList()
         Catch ex As Exception
             'Log error
             Dim objExceptionHandler As New ExceptionHandler(Me.Name, CType(sender, Button).Name, ex.Message)
@@ -264,14 +275,21 @@ Public Class CodeGenerator
     Protected Sub BindProjectFields()
 
         'Bind the project properties on the project tab.
+        Me.txtProjectName.DataBindings.Clear()
         Me.txtProjectName.DataBindings.Add("Text", Me._Project, "ProjectName")
         ' These are two-way bindings on the current _Project object; a new _Project set later is
-        ' not picked up by existing bindings.
+        ' not picked up by existing bindings, so each call clears them and binds afresh.
+        Me.txtProjectLocation.DataBindings.Clear()
         Me.txtProjectLocation.DataBindings.Add("Text", Me._Project, "ProjectDirectory")
+        Me.txtDatabaseServer.DataBindings.Clear()
         Me.txtDatabaseServer.DataBindings.Add("Text", Me._Project.DatabaseServer, "ServerAddress")
+        Me.txtDatabase.DataBindings.Clear()
         Me.txtDatabase.DataBindings.Add("Text", Me._Project.Database, "DatabaseName")
+        Me.txtDatabaseLogin.DataBindings.Clear()
         Me.txtDatabaseLogin.DataBindings.Add("Text", Me._Project.Database, "DatabaseLogin")
+        Me.txtDatabasePassword.DataBindings.Clear()
         Me.txtDatabasePassword.DataBindings.Add("Text", Me._Project.Database, "DatabasePassword")
+        Me.chkIntegratedSecurity.DataBindings.Clear()
         Me.chkIntegratedSecurity.DataBindings.Add("Checked", Me._Project.Database, "IntegratedSecurity")
         Me.lstSavedScripts.DataSource = Me._Project.GetAllFilesOfType(Project.FileTypes.SQLScript)
         Me.lstSavedScripts.DisplayMember = "File"
@@ -556,6 +574,16 @@ Public Class CodeGenerator
             ' set False on every other row. With three rows, rows 0 and 2 are cleared.
             Me.UntickTables(Me.dgridTables, CType(1, Integer), Me.dgridTables.Columns("GenerateCode").Index)
             Me.dgridTables.Refresh()
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+
+    'Gets the list of the database's stored procedures into a datagrid view
+    Protected Sub GetStoredProceduresList()
+        Try
+            Me.dgridStoredProcedures.DataSource = Me._Project.Database.StoredProcedures
+            Me.dgridStoredProcedures.Refresh()
         Catch ex As Exception
             Throw ex
         End Try

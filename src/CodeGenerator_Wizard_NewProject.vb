@@ -113,8 +113,8 @@ Public Class CodeGenerator_Wizard_NewProject
 
     End Sub
     ''' <summary>
-    ''' Returns only the file name and keeps the folder, with its trailing backslash, in _Directory;
-    ''' C:\Projects\Demo.cgproj gives "Demo.cgproj" and "C:\Projects\".
+    ''' Returns only the file name and keeps the folder, with its trailing directory separator, in
+    ''' _Directory; C:\Projects\Demo.cgproj gives "Demo.cgproj" and "C:\Projects\" on Windows.
     ''' </summary>
     Protected Function GetProjectFileName() As String
         Try
@@ -124,10 +124,10 @@ Public Class CodeGenerator_Wizard_NewProject
             dlgCreateProject.ShowDialog(Me)
 
             'Save the directory separately to use for the projects recent folder functionality in the main form
-            _Directory = dlgCreateProject.FileName.Substring(0, dlgCreateProject.FileName.LastIndexOf("\") + 1)
+            _Directory = dlgCreateProject.FileName.Substring(0, dlgCreateProject.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
             'Save the file name
-            GetProjectFileName = dlgCreateProject.FileName.Substring(dlgCreateProject.FileName.LastIndexOf("\") + 1)
+            GetProjectFileName = dlgCreateProject.FileName.Substring(dlgCreateProject.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
         Catch Ex As Exception
             Throw Ex
