@@ -89,13 +89,10 @@ Public Class TestGenerator
         Me.SaveProjectFile()
     End Sub
 
-    Public Property Project() As Project
+    Public ReadOnly Property Project() As Project
         Get
             Return Me._Project
         End Get
-        Set(ByVal value As Project)
-            Me._Project = value
-        End Set
     End Property
 
 End Class

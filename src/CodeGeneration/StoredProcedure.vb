@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports DataObjects
-Imports DBHandler
 
 Namespace Global.CodeGeneration
 
@@ -35,21 +34,19 @@ Namespace Global.CodeGeneration
                        ByVal Managed As Boolean,
                        ByVal ProcedureType As StoredProcedureType)
 
-            Dim objConnector As DBConnector,
-                    objColumns As DataTable,
+            Dim objColumns As DataTable,
                     lstKeys As New List(Of String),
                     lstAll As New List(Of String),
                     lstWhere As New List(Of String),
                     lstChanged As New List(Of DataRow),
+                    lstHeader As New List(Of String),
                     strTable As String,
-                    strStatement As String,
-                    strHeader As String
+                    strStatement As String
 
             Try
                 'Read the table's columns and primary key.
-                objConnector = New DBConnector(Database.DatabaseServer, Database.DatabaseLogin, Database.DatabasePassword, Database.DatabaseName, Database.IntegratedSecurity)
-                objColumns = objConnector.ExecuteDataTable("sp_columns", CommandType.StoredProcedure, New SqlParameter() {New SqlParameter("@table_name", TableName)})
-                For Each objRow As DataRow In objConnector.ExecuteDataTable("sp_pkeys", CommandType.StoredProcedure, New SqlParameter() {New SqlParameter("@table_name", TableName)}).Rows
+                objColumns = Database.ExecuteCatalogueProcedure("sp_columns", New SqlParameter() {New SqlParameter("@table_name", TableName)})
+                For Each objRow As DataRow In Database.ExecuteCatalogueProcedure("sp_pkeys", New SqlParameter() {New SqlParameter("@table_name", TableName)}).Rows
                     lstKeys.Add(objRow("COLUMN_NAME").ToString)
                 Next
                 If lstKeys.Count = 0 AndAlso (ProcedureType = StoredProcedureType._Delete OrElse ProcedureType = StoredProcedureType._Update) Then
@@ -109,12 +106,13 @@ Namespace Global.CodeGeneration
                 If Managed = True Then
                     Me._ProcedureText = strStatement
                 Else
-                    strHeader = "CREATE PROCEDURE [" & objColumns.Rows(0)("TABLE_OWNER").ToString & "].[" & Me._ProcedureName & "]"
-                    For intLoopCounter As Integer = 0 To Me._Parameters.Count - 1
-                        strHeader &= vbNewLine & "    @" & Me._Parameters(intLoopCounter)("COLUMN_NAME").ToString & " " & Me.GetParameterType(Me._Parameters(intLoopCounter)) &
-                                If(intLoopCounter < Me._Parameters.Count - 1, ",", "")
+                    lstHeader.Add("CREATE PROCEDURE [" & objColumns.Rows(0)("TABLE_OWNER").ToString & "].[" & Me._ProcedureName & "]")
+                    For Each objRow As DataRow In Me._Parameters
+                        lstHeader.Add("    @" & objRow("COLUMN_NAME").ToString & " " & Me.GetParameterType(objRow) & ",")
                     Next
-                    Me._ProcedureText = strHeader & vbNewLine & "AS" & vbNewLine & strStatement
+                    'The last parameter takes no comma.
+                    lstHeader(lstHeader.Count - 1) = lstHeader(lstHeader.Count - 1).TrimEnd(","c)
+                    Me._ProcedureText = String.Join(vbNewLine, lstHeader) & vbNewLine & "AS" & vbNewLine & strStatement
                 End If
             Catch ex As Exception
                 Throw ex

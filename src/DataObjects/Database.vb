@@ -40,7 +40,7 @@ Namespace Global.DataObjects
 #Region " Methods "
 
         'Runs one of the server's catalogue procedures against this database.
-        Protected Function ExecuteCatalogueProcedure(ByVal ProcedureName As String, ByVal Parameters() As SqlParameter) As DataTable
+        Public Function ExecuteCatalogueProcedure(ByVal ProcedureName As String, ByVal Parameters() As SqlParameter) As DataTable
             Dim objConnector As DBConnector
             Try
                 objConnector = New DBConnector(Me._DatabaseServer, Me._DatabaseLogin, Me._DatabasePassword, Me._DatabaseName, Me._IntegratedSecurity)
