@@ -37,7 +37,12 @@ Public Class Purchase
     Protected Sub LaunchInternetBrowser()
         Try
             Dim sURL As String = My.Settings.Setting_LicencePage
-            System.Diagnostics.Process.Start(sURL)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                ' Mono's shell execute opens no URL on Linux, so the desktop's handler is asked directly.
+                System.Diagnostics.Process.Start("xdg-open", sURL)
+            Else
+                System.Diagnostics.Process.Start(sURL)
+            End If
         Catch iEx As System.Exception
             Throw iEx
         End Try
