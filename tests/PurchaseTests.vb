@@ -4,9 +4,7 @@ Public Class PurchaseTests
     Public Sub WebsiteLinkOpensTheLicencePageAndDisablesPurchase()
         Dim strFolder As String = TestGenerator.NewFolder()
         'A browser that records the address it is given; xdg-open hands it the URL when there is no desktop.
-        File.WriteAllText(strFolder & "browser.sh", "#!/bin/sh" & vbLf & "echo ""$1"" > """ & strFolder & "opened.tmp""" & vbLf & "mv """ & strFolder & "opened.tmp"" """ & strFolder & "opened""" & vbLf)
-        Process.Start("chmod", "+x """ & strFolder & "browser.sh""").WaitForExit()
-        Environment.SetEnvironmentVariable("BROWSER", strFolder & "browser.sh")
+        Environment.SetEnvironmentVariable("BROWSER", TestGenerator.Recorder(strFolder, "echo ""$1"""))
 
         Dim blnPurchaseEnabled As Boolean = True
         Dim objError As Exception = Nothing
@@ -26,11 +24,7 @@ Public Class PurchaseTests
         End Using
         Assert.Null(objError)
         Assert.False(blnPurchaseEnabled)
-        Dim objWait As Stopwatch = Stopwatch.StartNew()
-        Do Until File.Exists(strFolder & "opened") OrElse objWait.Elapsed.TotalSeconds > 10
-            Threading.Thread.Sleep(100)
-        Loop
-        Assert.Equal("http://www.vendor.example/", File.ReadAllText(strFolder & "opened").Trim())
+        Assert.Equal("http://www.vendor.example/", TestGenerator.Recorded(strFolder))
     End Sub
 
 End Class

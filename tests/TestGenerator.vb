@@ -54,6 +54,22 @@ Public Class TestGenerator
         Return strFolder
     End Function
 
+    'A program, Folder & "recorder.sh", that writes what Command prints for its first argument to Folder & "recorded".
+    Public Shared Function Recorder(ByVal Folder As String, ByVal Command As String) As String
+        File.WriteAllText(Folder & "recorder.sh", "#!/bin/sh" & vbLf & Command & " > """ & Folder & "recorded.tmp""" & vbLf & "mv """ & Folder & "recorded.tmp"" """ & Folder & "recorded""" & vbLf)
+        Process.Start("chmod", "+x """ & Folder & "recorder.sh""").WaitForExit()
+        Return Folder & "recorder.sh"
+    End Function
+
+    'What the recorder wrote, once it has run (waiting at most 10 seconds).
+    Public Shared Function Recorded(ByVal Folder As String) As String
+        Dim objWait As Stopwatch = Stopwatch.StartNew()
+        Do Until File.Exists(Folder & "recorded") OrElse objWait.Elapsed.TotalSeconds > 10
+            Threading.Thread.Sleep(100)
+        Loop
+        Return File.ReadAllText(Folder & "recorded").Trim()
+    End Function
+
     'File > Create New Project, with the wizard answered as a user would: Browse to Folder & ProjectName.cgproj, then the database.
     Public Sub CreateProject(ByVal ProjectName As String, ByVal Folder As String, Optional ByVal Database As String = DatabaseName)
         Answer("New Project Wizard", Sub(objForm)
