@@ -95,8 +95,9 @@ Public Class CodeGenerator_Wizard_NewProject
                 Me.txtDatabase.Text = lclsConnection.Properties("Initial Catalog").Value.ToString
 
                 'Check to see if the integrated security was chosen
-                If lclsConnection.Properties(0).Value Is Nothing Then
-                    'Save the login information
+                If lclsConnection.Properties("Integrated Security").Value Is Nothing Then
+                    'Save the login information, unticking an earlier integrated security choice
+                    Me.chkIntegratedSecurity.Checked = False
                     Me.txtLogin.Text = lclsConnection.Properties("User ID").Value.ToString
                     Me.txtPassword.Text = lclsConnection.Properties("Password").Value.ToString
                 Else
@@ -121,7 +122,10 @@ Public Class CodeGenerator_Wizard_NewProject
             'Set the initial path for the file dialog
             Dim lclsDirectoryHandler As New DirectoryHandler
             dlgCreateProject.InitialDirectory = lclsDirectoryHandler.CreateMyCodeGeneratorProjectsFolder
-            dlgCreateProject.ShowDialog(Me)
+            If dlgCreateProject.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+                'Cancelled: keep the file name and directory as they were
+                Return txtProjectFile.Text
+            End If
 
             'Save the directory separately to use for the projects recent folder functionality in the main form
             _Directory = dlgCreateProject.FileName.Substring(0, dlgCreateProject.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)

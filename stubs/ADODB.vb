@@ -6,12 +6,12 @@ Namespace Global.ADODB
 
         Protected _Properties As New Properties()
 
-        'Integrated Security comes first (Nothing unless the string sets it), then Data Source,
-        'Initial Catalog, User ID and Password (empty when the string lacks them).
+        'Data Source, Initial Catalog, User ID and Password (empty when the string lacks them), then
+        'Integrated Security (Nothing unless the string sets it).
         Public Sub New(ByVal ConnectionString As String)
             Dim objBuilder As New System.Data.Common.DbConnectionStringBuilder()
             objBuilder.ConnectionString = ConnectionString
-            For Each strName As String In New String() {"Integrated Security", "Data Source", "Initial Catalog", "User ID", "Password"}
+            For Each strName As String In New String() {"Data Source", "Initial Catalog", "User ID", "Password", "Integrated Security"}
                 Dim objValue As Object = Nothing
                 If objBuilder.TryGetValue(strName, objValue) = False AndAlso strName <> "Integrated Security" Then
                     objValue = ""

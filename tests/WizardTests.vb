@@ -38,6 +38,13 @@ Public Class WizardTests
             objButton.PerformClick()
             Assert.Equal("server2", TestGenerator.Field(objWizard, "txtDatabaseServer").Text)
             Assert.Equal("Sales", TestGenerator.Field(objWizard, "txtDatabase").Text)
+
+            'A login after Integrated Security unticks the box again.
+            AnswerDataLink("Provider=SQLOLEDB;Data Source=localhost;Initial Catalog=Shop;User ID=sa;Password=pw")
+            objButton.PerformClick()
+            Assert.False(CType(TestGenerator.Field(objWizard, "chkIntegratedSecurity"), CheckBox).Checked)
+            Assert.Equal("sa", TestGenerator.Field(objWizard, "txtLogin").Text)
+            Assert.True(TestGenerator.Field(objWizard, "txtLogin").Enabled)
         End Using
     End Sub
 
