@@ -58,7 +58,7 @@ Public Class CodeGenerator
         Try
             ' Any exception is only logged through ExceptionHandler, with the form name, control
             ' name and message; nothing is rethrown to the caller.
-            Me.DisablePasswordFields(Not CType(sender, CheckBox).Checked)
+            Me.EnablePasswordFields(Not CType(sender, CheckBox).Checked)
         Catch ex As Exception
             Dim objExceptionHandler As New ExceptionHandler(Me.Name, CType(sender, CheckBox).Name, ex.Message)
         End Try
@@ -329,7 +329,7 @@ Public Class CodeGenerator
     End Sub
 
     'Enables / Disables the database username / password fields depending on the state of the Integrated Security checkbox.
-    Protected Sub DisablePasswordFields(ByVal Enabled As Boolean)
+    Protected Sub EnablePasswordFields(ByVal Enabled As Boolean)
         Me.txtDatabaseLogin.Enabled = Enabled
         Me.txtDatabasePassword.Enabled = Enabled
         If Enabled = False Then
@@ -344,7 +344,7 @@ Public Class CodeGenerator
         Dim arrTables() As String,
                 intLoopCounter As Integer,
                 managedClasses As CodeNamespace,
-                objFileHandler As DirectoryHandler,
+                objDirectoryHandler As DirectoryHandler,
                 storedProcedures As ManagedStoredProcedures,
                 objStoredProcedure As StoredProcedure,
                 outputDirectory As String = Me._Project.ProjectDirectory & "\ManagedProcedures" & Date.Now.ToString("yyyyMMddTHHmmss"),
@@ -431,10 +431,10 @@ Public Class CodeGenerator
                 If Me.rdoManaged.Checked = True Then
 
                     'Create any necessary directories
-                    objFileHandler = New DirectoryHandler()
-                    objFileHandler.CreateDirectory(outputDirectory)
-                    objFileHandler.CreateDirectory(outputDirectory & "\vb")
-                    objFileHandler.CreateDirectory(outputDirectory & "\csharp")
+                    objDirectoryHandler = New DirectoryHandler()
+                    objDirectoryHandler.CreateDirectory(outputDirectory)
+                    objDirectoryHandler.CreateDirectory(outputDirectory & "\vb")
+                    objDirectoryHandler.CreateDirectory(outputDirectory & "\csharp")
 
                     'Save the generated code to disk.
                     FileHandler.SaveTextFile(outputDirectory & "\vb\" & arrTables(intLoopCounter) & ".vb", storedProcedures.GetVBCode(managedClasses))
@@ -491,19 +491,19 @@ Public Class CodeGenerator
 
     'Executes SQL statements against the database.
     Protected Sub ExecuteSQL()
-        Dim cls As DBConnector
+        Dim objConnector As DBConnector
         Try
 
             'Execute the query
-            cls = New DBConnector(Me._Project.DatabaseServer.ServerAddress, _
+            objConnector = New DBConnector(Me._Project.DatabaseServer.ServerAddress, _
                         Me._Project.Database.DatabaseLogin, _
                         Me._Project.Database.DatabasePassword, _
                         Me._Project.Database.DatabaseName, _
                         Me._Project.Database.IntegratedSecurity)
             ' Runs whatever is currently in the script box, including edits made after loading, as
             ' a single text command; the returned table is discarded.
-            cls.ExecuteDataTable(Me.txtScript.Text, CommandType.Text, Nothing)
-            cls = Nothing
+            objConnector.ExecuteDataTable(Me.txtScript.Text, CommandType.Text, Nothing)
+            objConnector = Nothing
         Catch ex As Exception
             'Throw error
             Throw ex
@@ -609,21 +609,21 @@ Public Class CodeGenerator
 
         Dim objDialogResult As DialogResult,
                 fileName As String = "",
-                objFileHandler As DirectoryHandler
+                objDirectoryHandler As DirectoryHandler
 
         Try
             'Ask the user where the project file is.
-            objFileHandler = New DirectoryHandler
+            objDirectoryHandler = New DirectoryHandler
             ' The dialog opens in the folder returned by the handler, whatever file it was last
             ' used on.
-            Me.dlgOpenProject.InitialDirectory = objFileHandler.CreateMyCodeGeneratorProjectsFolder()
+            Me.dlgOpenProject.InitialDirectory = objDirectoryHandler.CreateMyCodeGeneratorProjectsFolder()
             objDialogResult = Me.dlgOpenProject.ShowDialog(Me)
 
             If objDialogResult = Windows.Forms.DialogResult.OK Then
                 fileName = Me.dlgOpenProject.FileName
                 ' Order matters here: project data must be loaded before tables are listed, and
                 ' fields are enabled before binding (see EnableFields).
-                Me._Project.SetProjectFileData(fileName)
+                Me._Project.LoadProjectFileData(fileName)
                 Me.GetTablesList()
                 Me.EnableFields()
                 Me.BindProjectFields()
@@ -649,7 +649,7 @@ Public Class CodeGenerator
 
         Try
             'Save the project file.
-            Me._Project.GetProjectFileData(Me._Project.ProjectDirectory & Me._Project.ProjectFile(0).FileName)
+            Me._Project.SaveProjectFileData(Me._Project.ProjectDirectory & Me._Project.ProjectFile(0).FileName)
             ' Cleared only after the call above returns, so a failed save leaves the project
             ' marked dirty.
             Me._Dirty = False

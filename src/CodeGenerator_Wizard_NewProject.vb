@@ -80,13 +80,13 @@ Public Class CodeGenerator_Wizard_NewProject
 
         Try
             'Create a new data link
-            Dim l_lclsDataLink As IDataSourceLocator
+            Dim lclsDataLink As IDataSourceLocator
             ' PromptNew returns Nothing when the user cancels the data link dialog, and the fields
             ' then stay as they were.
-            l_lclsDataLink = New DataLinksClass
+            lclsDataLink = New DataLinksClass
 
             'Set the new connection to hold the link
-            lclsConnection = l_lclsDataLink.PromptNew()
+            lclsConnection = lclsDataLink.PromptNew()
 
             'Check if the connection was made
             If lclsConnection IsNot Nothing Then

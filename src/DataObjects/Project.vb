@@ -56,7 +56,7 @@ Namespace Global.DataObjects
         End Function
 
         'Writes the whole project to the flat file, one Name=Value line for each value.
-        Public Sub GetProjectFileData(ByVal FileName As String)
+        Public Sub SaveProjectFileData(ByVal FileName As String)
             Dim strText As New System.Text.StringBuilder()
             Try
                 strText.AppendLine("ProjectName=" & Me._ProjectName)
@@ -77,8 +77,8 @@ Namespace Global.DataObjects
             End Try
         End Sub
 
-        'Reads a flat file written by GetProjectFileData into this project.
-        Public Sub SetProjectFileData(ByVal FileName As String)
+        'Reads a flat file written by SaveProjectFileData into this project.
+        Public Sub LoadProjectFileData(ByVal FileName As String)
             Dim objValues As New Dictionary(Of String, String),
                     intSeparator As Integer
             Try
