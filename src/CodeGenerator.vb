@@ -178,7 +178,7 @@ Public Class CodeGenerator
             ' CellBeginEdit fires before the clicked cell takes its new value. Every other row is
             ' therefore cleared and the edited row keeps whatever the user sets, leaving at most
             ' one table ticked for unregistered copies.
-            Me.UntickTables(CType(sender, DataGridView), CType(e.RowIndex, Integer), CType(e.ColumnIndex, Integer))
+            Me.UntickTables(CType(sender, DataGridView), e.RowIndex, e.ColumnIndex)
         Catch ex As Exception
             'Log error
             Dim objExceptionHandler As New ExceptionHandler(Me.Name, CType(sender, DataGridView).Name, ex.Message)
@@ -572,7 +572,7 @@ Public Class CodeGenerator
             FormatTablesDataGridView(Me.dgridTables)
             ' For unregistered copies, the row at index 1 is left as it was and GenerateCode is
             ' set False on every other row. With three rows, rows 0 and 2 are cleared.
-            Me.UntickTables(Me.dgridTables, CType(1, Integer), Me.dgridTables.Columns("GenerateCode").Index)
+            Me.UntickTables(Me.dgridTables, 1, Me.dgridTables.Columns("GenerateCode").Index)
             Me.dgridTables.Refresh()
         Catch ex As Exception
             Throw ex
