@@ -1,4 +1,4 @@
-Public Class SlipTests
+Public Class ProjectFieldsTests
 
     <Fact>
     Public Sub IntegratedSecurityDisablesTheLoginAndUntickingEnablesIt()
